@@ -133,17 +133,27 @@ Module Declarations
         '* Get Current Folder
         '*******************************************************************
 
-        gvCurrentFolder = Reflection.Assembly.GetExecutingAssembly().GetName.CodeBase
-        ' Everything after the last backslash is cut off and the backslash itself is kept, so
-        ' "\Program Files\Stamps\app.exe" becomes "\Program Files\Stamps\". If the path has no
-        ' backslash, LastIndexOf gives -1 and the result is an empty string.
+        gvCurrentFolder = Reflection.Assembly.GetExecutingAssembly().Location
+        ' Everything after the last separator is cut off and the separator itself is kept, so
+        ' "\Program Files\Stamps\app.exe" becomes "\Program Files\Stamps\".
         gvCurrentFolder = gvCurrentFolder.Substring(0, gvCurrentFolder. _
-            LastIndexOf("\") + 1)
+            LastIndexOf(IO.Path.DirectorySeparatorChar) + 1)
 
-        ' Both variables hold the same folder with its trailing backslash, so a file name such as
+        ' Both variables hold the same folder with its trailing separator, so a file name such as
         ' gvDatabaseName can be appended without adding a separator.
         gvApplicationPath = gvCurrentFolder
 
+    End Sub
+
+    ''' <summary>
+    ''' Shows the wait cursor while the program works, and the default cursor again after.
+    ''' </summary>
+    Sub ShowWaitCursor(ByVal Show As Boolean)
+        If Show Then
+            Cursor.Current = Cursors.WaitCursor
+        Else
+            Cursor.Current = Cursors.Default
+        End If
     End Sub
 
     ''' <summary>

@@ -307,6 +307,7 @@ Partial Class frmImport
         'frmImport
         '
         Me.ClientSize = New System.Drawing.Size(240, 279)
+        Me.Font = New System.Drawing.Font("Tahoma", 8.0!)
         Me.Controls.Add(Me.pnlInOut)
         Me.MaximizeBox = False
         Me.MinimizeBox = False

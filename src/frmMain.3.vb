@@ -240,6 +240,7 @@ Partial Public Class frmMain
         Me.tbrMain.Buttons.Add(Me.tbbPost)
         Me.tbrMain.Buttons.Add(Me.tbbMaint)
         Me.tbrMain.ImageList = Me.ImageList1
+        Me.tbrMain.Dock = System.Windows.Forms.DockStyle.Bottom
         '
         'tbbSearch
         '
@@ -1174,6 +1175,8 @@ Partial Public Class frmMain
         Me.Controls.Add(Me.pnlView)
         Me.Controls.Add(Me.pnlPost)
         Me.Controls.Add(Me.tbrMain)
+        Me.ClientSize = New System.Drawing.Size(240, 300)
+        Me.Font = New System.Drawing.Font("Tahoma", 8.0!)
         Me.Menu = Me.mmuMain
         Me.Text = "Selnorex Stamps"
 

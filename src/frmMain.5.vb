@@ -229,7 +229,7 @@ Partial Public Class frmMain
             If orderStr = "R.iCondition" Then orderStr = "X.iDescription"
             qStr = qStr & " Order by " & orderStr
 
-            Cursor.ShowWaitCursor(True)
+            ShowWaitCursor(True)
             If Not fSearchDB(qStr) Then
                 MsgBox("No records found.", , gvMsgHeader)
             Else
@@ -238,7 +238,7 @@ Partial Public Class frmMain
                 lblSearch_Found.Text = dtRecords.DefaultView.Count
                 cboEnquire_Type.SelectedIndex = 0 'default add to tree
             End If
-            Cursor.ShowWaitCursor(False)
+            ShowWaitCursor(False)
             ' impMenu stays disabled after a search. It is enabled again when the first search box
             ' gets focus, or in insert/edit mode.
             impMenu.Enabled = False
@@ -311,10 +311,10 @@ Partial Public Class frmMain
             gvRecordId = MyRecordid
 
         Catch ex As SqlCeException
-            Cursor.ShowWaitCursor(False)
+            ShowWaitCursor(False)
             MsgBox(ex.Message, , gvMsgHeader)
         Catch ex As Exception
-            Cursor.ShowWaitCursor(False)
+            ShowWaitCursor(False)
             MsgBox(ex.Message, , gvMsgHeader)
         End Try
 

@@ -88,14 +88,14 @@ Partial Public Class frmMain
 	End Sub
 	Private Sub btnInput_Duplicate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInput_Duplicate.Click
 		If txtDetails_Title.Text = "" Then MsgBox("No record to duplicate.", 0, gvMsgHeader) : Exit Sub
-		Cursor.ShowWaitCursor(True)
+		ShowWaitCursor(True)
 		Call EnqButtonUpdate()
 		' The ids are fetched explicitly because the copied combo selections do not change, so no
 		' SelectedIndexChanged fires to set them.
 		gvTypeId = fRetrieveId("tType", "iTypeId", cboDetails_Type.Text, "iDescription")
 		gvGroupId = fRetrieveId("tGroup", "iGroupId", cboDetails_Group.Text, "iDescription")
 		gvConditionId = fRetrieveId("tCondition", "iConditionId", cboDetails_Condition.Text, "iDescription")
-		Cursor.ShowWaitCursor(False)
+		ShowWaitCursor(False)
 		' With the mode set to Insert, the next update takes the Insert path and leaves the source
 		' record as it was.
 		gvInputMode = "Insert"
@@ -139,7 +139,7 @@ Partial Public Class frmMain
 				End Select
 
 				lvSearchType = "Select R.*,T.iDescription iTypeDescription,C.iDescription iGroupDescription,X.iDescription iConditionDescription From tRecords R,tType T,tGroup C,tCondition X Where T.iTypeId=R.iTypeid and C.iGroupId=R.iGroupid and  X.iConditionId=R.iConditionId" & lvCriteria
-				Cursor.ShowWaitCursor(True)
+				ShowWaitCursor(True)
 				If fSearchDB(lvSearchType) = False Then
 					MsgBox("No records found.", 0, gvMsgHeader)
 				Else : lblSearch_Found.Text = dtRecords.DefaultView.Count
@@ -148,7 +148,7 @@ Partial Public Class frmMain
 			End If
 			' The wait cursor is reset here, outside the inner If, so it is also cleared after a
 			' "no records" message.
-			Cursor.ShowWaitCursor(False)
+			ShowWaitCursor(False)
 		End If
 	End Sub
 
