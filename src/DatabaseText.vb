@@ -839,6 +839,13 @@ Module DatabaseText
     End Sub
 
     ''' <summary>
+    ''' Returns field MyPiece, counting from 1, of a line whose every field ends with MySeperator.
+    ''' </summary>
+    Public Function fGetPiece(ByVal MyLine As String, ByVal MyPiece As Integer, ByVal MySeperator As String) As String
+        fGetPiece = Split(MyLine, MySeperator)(MyPiece - 1)
+    End Function
+
+    ''' <summary>
     ''' Checks that MyWorkLossValue is not already in column MyWorkLoss of MyTableName. MyField must
     ''' select the record id, since it is compared with MyRecordId. On an error the function returns
     ''' False, its default value, after showing the message.
