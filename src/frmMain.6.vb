@@ -107,8 +107,8 @@ Partial Public Class frmMain
 		Try
 			' VB's And does not short-circuit, so the Item lookup runs even when CurrentRowIndex
 			' is -1 or the grid is empty; the IndexOutOfRangeException this raises is caught below
-			' and reported as no records.
-			If (dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "") Then
+			' and reported as no records, as is the empty cell an empty grid gives under Mono.
+			If (dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "") Then
 				' Column 20 of the grid is read as the record id here and in the grid click
 				' handler, so the query's column order must keep it there.
 				gpDbExport(CType(dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 20), Integer))
@@ -154,7 +154,7 @@ Partial Public Class frmMain
 
 	Private Sub btnEnquire_Export_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEnquire_Export.Click
 		Try
-			If (dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "") Then
+			If (dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "") Then
 				gpDbExport(0)
 			Else : MsgBox("No records to export.", 0, gvMsgHeader)
 			End If
@@ -165,7 +165,7 @@ Partial Public Class frmMain
 
 	Private Sub dgdEnquire_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgdEnquire.Click
 		Try
-			If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0) <> "" Then
+			If dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "" Then
 				gvRecordId = CType(dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 20), Integer)
 				Call PopulateView(gvRecordId)
 			End If
