@@ -16,12 +16,39 @@ Public Module Program
     End Sub
 
     Public Function Start() As frmMain
-        dtRecords.Columns.Clear()
+        dsStamps = New DataSet("Stamps")
+        dtRecords = dsStamps.Tables.Add("tRecords")
         gvDatabaseName = "data.sdf"
         gvRecordId = 0
         Dim Main As New frmMain()
         Main.Show()
         Return Main
     End Function
+
+    ''' <summary>
+    ''' Clicks a button as a user does: focus moves to it first, so the box being left is checked.
+    ''' </summary>
+    Public Sub Press(ByVal Button As Button)
+        Button.Focus()
+        Button.PerformClick()
+    End Sub
+
+    ''' <summary>
+    ''' Writes a record through the program's own update, with the sample "<NA>" lookups.
+    ''' </summary>
+    Public Sub Post(ByVal Title As String, ByVal Country As String, ByVal Face As Double, ByVal Year As Integer)
+        pUpdateDbDetails("Insert", "", "", "", 1, 0, Country, Title, Face, "", 1, "", "", 0, 0, 0, "", "", 1, Year, "", 0)
+    End Sub
+
+    ''' <summary>
+    ''' Searches on one field from the Search panel.
+    ''' </summary>
+    Public Sub Search(ByVal Main As frmMain, ByVal Field As String, ByVal Operation As String, ByVal Text As String)
+        Main.mitSearch.PerformClick()
+        Main.cboSearch_Fields1.SelectedItem = Field
+        Main.cboSearch_Type1.SelectedItem = Operation
+        Main.txtSearch_Text1.Text = Text
+        Press(Main.btnSearch_Search)
+    End Sub
 
 End Module

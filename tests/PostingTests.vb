@@ -1,0 +1,60 @@
+Public Class PostingTests
+
+    <Fact>
+    Public Sub InsertedRecordComesBackWithEveryField()
+        Program.Install()
+        Dim Picture As String = Path.Combine(Path.GetTempPath(), "stamp.png")
+        Using Image As New Bitmap(4, 3)
+            Image.Save(Picture)
+        End Using
+        Using Said As New Dialogs()
+            Dim Main As frmMain = Program.Start()
+            Main.MenuItem4.PerformClick()
+            Press(Main.btnInput_Insert)
+            Main.txtDetails_Title.Text = "Penny Black"
+            Main.txtDetails_Country.Text = "Great Britain"
+            Main.cboDetails_Type.SelectedItem = "Regular"
+            Main.cboDetails_Condition.SelectedItem = "Fine"
+            Main.cboDetails_Group.SelectedItem = "Block"
+            Main.cboDetails_Hinged.SelectedItem = "Lightly"
+            Main.cboDetails_Gum.SelectedItem = "Original"
+            Main.cboDetails_Cancel.SelectedItem = "Used Lightly"
+            Main.txtDetails_Colour.Text = "Black"
+            Main.txtDetails_Faults.Text = "Thin"
+            Main.txtDetails_Face.Text = "0.01"
+            Main.txtDetails_Market.Text = "250.5"
+            Main.txtDetails_Cost.Text = "120"
+            Main.txtDetails_Purchased.Text = "1999"
+            Main.txtDetails_Quantity.Text = "2"
+            Main.txtDetails_Catalog.Text = "SG 1 Plate 6"
+            Main.txtDetails_Year.Text = "1840"
+            Main.txtDetails_Topic.Text = "Royalty"
+            Main.txtDetails_Remarks.Text = "Four margins"
+            Main.tclDetails.SelectedIndex = 3
+            Said.Answer(Picture)
+            Press(Main.btnDetails_Browse)
+            Assert.Equal(Picture, Main.txtDetails_Path.Text)
+            Press(Main.btnInput_Update)
+            Assert.Equal("Record updated successfully!", Said.Last)
+
+            Main.mitSearch.PerformClick()
+            Main.cboSearch_Fields1.SelectedItem = "Description"
+            Main.cboSearch_Type1.SelectedItem = "equal"
+            Main.txtSearch_Text1.Text = "Penny Black"
+            Press(Main.btnSearch_Search)
+            Assert.Equal("1", Main.lblSearch_Found.Text)
+            Main.mitView.PerformClick()
+            Press(Main.btnView_Start)
+            Assert.Equal({"Penny Black", "Great Britain", "Regular", "Fine", "Block", "Lightly", "Original", "Used Lightly",
+                          "Black", "Thin", "0.01", "250.50", "120.00", "1999", "2", "SG 1 Plate 6", "1840", "Royalty", "Four margins", Picture},
+                         {Main.txtDetails_Title.Text, Main.txtDetails_Country.Text, Main.cboDetails_Type.Text, Main.cboDetails_Condition.Text,
+                          Main.cboDetails_Group.Text, Main.cboDetails_Hinged.Text, Main.cboDetails_Gum.Text, Main.cboDetails_Cancel.Text,
+                          Main.txtDetails_Colour.Text, Main.txtDetails_Faults.Text, Main.txtDetails_Face.Text, Main.txtDetails_Market.Text,
+                          Main.txtDetails_Cost.Text, Main.txtDetails_Purchased.Text, Main.txtDetails_Quantity.Text, Main.txtDetails_Catalog.Text,
+                          Main.txtDetails_Year.Text, Main.txtDetails_Topic.Text, Main.txtDetails_Remarks.Text, Main.txtDetails_Path.Text})
+            Assert.Equal(New Size(4, 3), Main.pbxDetails_Image.Image.Size)
+            Main.Close()
+        End Using
+    End Sub
+
+End Class
