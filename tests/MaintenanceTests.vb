@@ -32,17 +32,59 @@ Public Class MaintenanceTests
     End Sub
 
     <Fact>
-    Public Sub DescriptionAlreadyOnFileIsRefused()
+    Public Sub DescriptionAlreadyOnFileIsRefusedOnInsertAndEdit()
         Program.Install()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
             Main.MenuItem8.PerformClick()
-            Main.cboMaint.SelectedItem = "Group"
+            Main.cboMaint.SelectedItem = "Condition"
             Press(Main.btnMaint_Insert)
-            Main.txtMaint.Text = "block"
+            Main.txtMaint.Text = "good"
             Main.btnMaint_Update.Focus()
             Assert.Equal("Description already on file.", Said.Last)
             Assert.True(Main.txtMaint.Focused)
+            Press(Main.btnMaint_Cancel)
+            Assert.Equal(7, Main.lbxMaint.Items.Count)
+
+            Main.lbxMaint.SelectedItem = "Poor"
+            Press(Main.btnMaint_Edit)
+            Main.txtMaint.Text = "Superb"
+            Main.btnMaint_Update.Focus()
+            Assert.Equal("Description already on file.", Said.Last)
+            Main.txtMaint.Text = "Poor"
+            Press(Main.btnMaint_Update)
+            Main.lbxMaint.SelectedItem = "Poor"
+            Press(Main.btnMaint_Edit)
+            Main.txtMaint.Text = "Damaged"
+            Press(Main.btnMaint_Update)
+            Assert.Equal("Record updated!", Said.Last)
+            Assert.Equal({"<NA>", "Damaged", "Fine", "Fine-Very Fine", "Good", "Superb", "Very Fine"}, Main.cboDetails_Condition.Items.Cast(Of String)())
+            Main.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DefaultAndUsedDescriptionsStayUnusedOnesAreDeleted()
+        Program.Install()
+        Using Said As New Dialogs()
+            Dim Main As frmMain = Program.Start()
+            pUpdateDbDetails("Insert", "", "", "", 1, 0, "", "Airmail", 0, "", 1, "", "", 0, 0, 0, "", "", 5, 0, "", 0)
+            Main.MenuItem8.PerformClick()
+            Main.cboMaint.SelectedItem = "Type"
+            Main.lbxMaint.SelectedItem = "<NA>"
+            Press(Main.btnMaint_Edit)
+            Assert.Equal("Cannot edit default record.", Said.Last)
+            Press(Main.btnMaint_Delete)
+            Assert.Equal("Cannot delete default record.", Said.Last)
+            Main.lbxMaint.SelectedItem = "Air Mail"
+            Press(Main.btnMaint_Delete)
+            Assert.Equal("Record cannot be deleted as it is being used.", Said.Last)
+            Main.lbxMaint.SelectedItem = "Coil"
+            Press(Main.btnMaint_Delete)
+            Assert.Equal("Record deleted!", Said.Last)
+            Assert.Equal(10, Main.lbxMaint.Items.Count)
+            Assert.DoesNotContain("Coil", Main.cboDetails_Type.Items.Cast(Of String)())
+            Assert.Contains("Air Mail", Main.cboDetails_Type.Items.Cast(Of String)())
             Main.Close()
         End Using
     End Sub

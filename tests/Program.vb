@@ -41,6 +41,15 @@ Public Module Program
     End Sub
 
     ''' <summary>
+    ''' The number of records, as Database Options counts them.
+    ''' </summary>
+    Public Function Records() As Integer
+        Dim Count As New Label
+        pLoadDbStats(New Label, Count, New TextBox)
+        Return CInt(Count.Text)
+    End Function
+
+    ''' <summary>
     ''' Searches on one field from the Search panel.
     ''' </summary>
     Public Sub Search(ByVal Main As frmMain, ByVal Field As String, ByVal Operation As String, ByVal Text As String)
