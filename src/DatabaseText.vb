@@ -466,7 +466,7 @@ Module DatabaseText
     ''' below. So the file must hold exactly the enabled fields, in that order. With iTestFlag set,
     ''' every line is parsed but no connection is opened, no lookup runs and nothing is written.
     ''' </summary>
-    Public Sub pReadFileToDB(ByVal iPath As String, ByVal iSeperator As String, ByVal iTestFlag As Boolean, ByVal iCancellationFlag As Boolean, ByVal iCatalogFlag As Boolean, ByVal iColourFlag As Boolean, ByVal iConditionFlag As Boolean, ByVal iCostFlag As Boolean, ByVal iCountryFlag As Boolean, ByVal iDescriptionFlag As Boolean, ByVal iFaceValueFlag As Boolean, ByVal iFaultsFlag As Boolean, ByVal iGroupFlag As Boolean, ByVal iGumFlag As Boolean, ByVal iHingedFlag As Boolean, ByVal iMarketValueFlag As Boolean, ByVal iPurchasedFlag As Boolean, ByVal iQuantityFlag As Boolean, ByVal iRemarksFlag As Boolean, ByVal iTopicFlag As Boolean, ByVal iTypeFlag As Boolean, ByVal iYearFlag As Boolean, ByVal iImageFlag As Boolean)
+    Public Sub pReadFileToDB(ByVal iPath As String, ByVal iSeperator As String, ByVal iTestFlag As Boolean, ByVal iDescriptionFlag As Boolean, ByVal iCountryFlag As Boolean, ByVal iTypeFlag As Boolean, ByVal iConditionFlag As Boolean, ByVal iGroupFlag As Boolean, ByVal iHingedFlag As Boolean, ByVal iGumFlag As Boolean, ByVal iCancellationFlag As Boolean, ByVal iColourFlag As Boolean, ByVal iFaultsFlag As Boolean, ByVal iFaceValueFlag As Boolean, ByVal iMarketValueFlag As Boolean, ByVal iCostFlag As Boolean, ByVal iPurchasedFlag As Boolean, ByVal iQuantityFlag As Boolean, ByVal iCatalogFlag As Boolean, ByVal iYearFlag As Boolean, ByVal iTopicFlag As Boolean, ByVal iRemarksFlag As Boolean, ByVal iImageFlag As Boolean)
 
         Dim iCtr As Short
         Dim iCountr As Integer = 0
@@ -552,8 +552,8 @@ Module DatabaseText
                     'Country
                     If iCountryFlag Then
                         iCtr = iCtr + 1
-                        ' Text fields are cut before insert: most to 30 characters, Catalog to 2,
-                        ' Topic to 50, Remarks to 100 and Image to 200. Description is not cut.
+                        ' Text fields are cut before insert: most to 30 characters, Topic to 50,
+                        ' Remarks to 100 and Image to 200. Description is not cut.
                         iCountry = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
                     Else
                         iCountry = ""
@@ -735,7 +735,7 @@ Module DatabaseText
                     'Catalog
                     If iCatalogFlag Then
                         iCtr = iCtr + 1
-                        iCatalog = Left(fGetPiece(sPiece, iCtr, iSeperator), 2)
+                        iCatalog = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
                     Else
                         iCatalog = ""
                     End If
