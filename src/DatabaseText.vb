@@ -41,7 +41,7 @@ Module DatabaseText
         Dim dsFileStat As System.IO.FileInfo
 
         dsFileStat = New System.IO.FileInfo(gvCurrentDatabase)
-        MySize.Text = CInt(dsFileStat.Length / 1026) & "K"
+        MySize.Text = CInt(dsFileStat.Length / 1024) & "K"
         MyText.Text = gvCurrentDatabase
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
