@@ -71,6 +71,26 @@ Module Setting
         pWriteSetting("Version", MySerial)
     End Sub
 
+    Private Declare Function statx Lib "libc" (ByVal DirFd As Integer, ByVal Path As String, ByVal Flags As Integer, ByVal Mask As Integer, ByVal Buffer As Byte()) As Integer
+
+    ''' <summary>
+    ''' When MyFile was made. Mono on Linux gives a file's last change as its creation time, so the
+    ''' birth time that the system keeps is taken where it is the earlier.
+    ''' </summary>
+    Public Function GetCreationTime(ByVal MyFile As String) As Date
+        Dim iStat(255) As Byte
+        GetCreationTime = System.IO.File.GetCreationTime(MyFile)
+        Try
+            ' statx(AT_FDCWD, MyFile, 0, STATX_BTIME) puts the birth time's seconds at byte 80.
+            If statx(-100, MyFile, 0, &H800, iStat) = 0 AndAlso (BitConverter.ToInt32(iStat, 0) And &H800) <> 0 Then
+                Dim iBorn As Date = DateTimeOffset.FromUnixTimeSeconds(BitConverter.ToInt64(iStat, 80)).LocalDateTime
+                If iBorn < GetCreationTime Then GetCreationTime = iBorn
+            End If
+        Catch Exception As Exception
+            ' No statx here: the runtime's creation time stands.
+        End Try
+    End Function
+
     ''' <summary>
     ''' The database file, whose creation date starts the trial.
     ''' </summary>

@@ -33,7 +33,7 @@ Partial Public Class frmMain
         If gvDemoVersion Then
 
             'gets file creation time of stamps database file.
-            Dim dFileCreationTime As Date = System.IO.File.GetCreationTime(Setting.GetFileName)
+            Dim dFileCreationTime As Date = Setting.GetCreationTime(Setting.GetFileName)
 
             'gets number of days left before exceeding limit.
             gvDemoTimeLeft = DateDiff(DateInterval.Day, dFileCreationTime, Microsoft.VisualBasic.Now)
@@ -242,7 +242,7 @@ Partial Public Class frmMain
 
             ' gvDemoTimeLeft holds whole days elapsed since the database file was created, not
             ' days left. The trial ends once elapsed days reach gvDemoTimeLimit. Choosing No here,
-            ' or entering a wrong serial, closes the main form from inside Load.
+            ' or entering a wrong serial, closes the main form as soon as Load is done.
             If MsgBox("Trial period has expired." & vbCr & _
                "For information to activate this software visit www.vendor.example or" & vbCr & _
                "Click YES to enter Serial Number.", MsgBoxStyle.YesNo, gvMsgHeader) = MsgBoxResult.Yes Then
@@ -255,11 +255,11 @@ Partial Public Class frmMain
                     lblAbout.Text = "Version (" & gvVersionNo & ")"
                 Else
                     MsgBox("Incorrect Serial No.", 0, gvMsgHeader)
-                    Me.Close()
+                    Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
                 End If
             Else
-                Me.Close()
+                Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
             End If
         ElseIf gvDemoTimeLeft < gvDemoTimeLimit And gvDemoVersion Then
             ' This branch runs only while elapsed days are below the limit, so the result is at
