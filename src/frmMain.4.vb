@@ -484,10 +484,10 @@ Partial Public Class frmMain
     End Sub
     Private Sub txtMaint_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMaint.LostFocus
 
-        ' Validation is skipped in browse mode, for blank text, and while Cancel has focus.
-        ' Without the Cancel check, a rejected description would pull focus back and Cancel could
-        ' not be clicked.
-        If gvInputMode = "Browse" Or txtMaint.Text = "" Or btnMaint_Cancel.Focused Then
+        ' Validation is skipped in browse mode, for blank text, and while Cancel has focus or, as
+        ' Mono focuses it only after this, is being clicked. Without the Cancel check, a rejected
+        ' description would pull focus back and Cancel could not be clicked.
+        If gvInputMode = "Browse" Or txtMaint.Text = "" Or btnMaint_Cancel.Focused Or (MouseButtons = MouseButtons.Left And btnMaint_Cancel.RectangleToScreen(btnMaint_Cancel.ClientRectangle).Contains(MousePosition)) Then
             Exit Sub
         End If
 

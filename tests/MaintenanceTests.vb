@@ -43,7 +43,7 @@ Public Class MaintenanceTests
             Main.btnMaint_Update.Focus()
             Assert.Equal("Description already on file.", Said.Last)
             Assert.True(Main.txtMaint.Focused)
-            Press(Main.btnMaint_Cancel)
+            Main.btnMaint_Cancel.PerformClick()
             Assert.Equal(7, Main.lbxMaint.Items.Count)
 
             Main.lbxMaint.SelectedItem = "Poor"
