@@ -195,13 +195,17 @@ Namespace Global.System.Data.SqlServerCe
             Connection = New SqlCeConnection(ConnectionString)
         End Sub
 
+        Private Shared Sub MustBeNew(ByVal Path As String)
+            If IO.File.Exists(Path) Then
+                Throw New SqlCeException("The database file already exists. [ Data Source = " & Path & " ]")
+            End If
+        End Sub
+
         ''' <summary>
         ''' Makes the empty database file; it fails when the file already exists.
         ''' </summary>
         Public Sub CreateDatabase()
-            If IO.File.Exists(Connection.Path) Then
-                Throw New SqlCeException("The database file already exists. [ Data Source = " & Connection.Path & " ]")
-            End If
+            MustBeNew(Connection.Path)
             SqliteConnection.CreateFile(Connection.Path)
         End Sub
 
@@ -211,9 +215,7 @@ Namespace Global.System.Data.SqlServerCe
         ''' </summary>
         Public Sub Compact(ByVal DestConnectionString As String)
             Dim Copy As New SqlCeConnection(DestConnectionString)
-            If IO.File.Exists(Copy.Path) Then
-                Throw New SqlCeException("The database file already exists. [ Data Source = " & Copy.Path & " ]")
-            End If
+            MustBeNew(Copy.Path)
             Connection.Open()
             Try
                 Dim Command As SqlCeCommand = Connection.CreateCommand()

@@ -2,15 +2,6 @@ Imports System.Reflection
 
 Public Class EnquiryTests
 
-    Private Shared Function StartWithStamps() As frmMain
-        Program.Install()
-        Dim Main As frmMain = Program.Start()
-        Post("Penny Black", "Great Britain", 0.01, 1840)
-        Post("Queen's Head", "Great Britain", 5, 1901)
-        Post("Inverted Jenny", "United States", 24, 1918)
-        Return Main
-    End Function
-
     Private Shared Sub ClickRow(ByVal Main As frmMain, ByVal Row As Integer)
         Main.dgdEnquire.CurrentRowIndex = Row
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main.dgdEnquire, {EventArgs.Empty})

@@ -1,12 +1,20 @@
 Public Class PostingTests
 
-    <Fact>
-    Public Sub InsertedRecordComesBackWithEveryField()
-        Program.Install()
+    ''' <summary>
+    ''' A 4 by 3 picture to browse for.
+    ''' </summary>
+    Private Shared Function NewPicture() As String
         Dim Picture As String = Path.Combine(Path.GetTempPath(), "stamp.png")
         Using Image As New Bitmap(4, 3)
             Image.Save(Picture)
         End Using
+        Return Picture
+    End Function
+
+    <Fact>
+    Public Sub InsertedRecordComesBackWithEveryField()
+        Program.Install()
+        Dim Picture As String = NewPicture()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
             Main.MenuItem4.PerformClick()
@@ -135,10 +143,7 @@ Public Class PostingTests
     <Fact>
     Public Sub ClearDropsTheImage()
         Program.Install()
-        Dim Picture As String = Path.Combine(Path.GetTempPath(), "stamp.png")
-        Using Image As New Bitmap(4, 3)
-            Image.Save(Picture)
-        End Using
+        Dim Picture As String = NewPicture()
         Using Said As New Dialogs(Picture)
             Dim Main As frmMain = Program.Start()
             Main.MenuItem4.PerformClick()

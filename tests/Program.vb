@@ -41,6 +41,18 @@ Public Module Program
     End Sub
 
     ''' <summary>
+    ''' Starts on a new install with three stamps on file.
+    ''' </summary>
+    Public Function StartWithStamps() As frmMain
+        Install()
+        Dim Main As frmMain = Start()
+        Post("Penny Black", "Great Britain", 0.01, 1840)
+        Post("Queen's Head", "Great Britain", 5, 1901)
+        Post("Inverted Jenny", "United States", 24, 1918)
+        Return Main
+    End Function
+
+    ''' <summary>
     ''' The number of records, as Database Options counts them.
     ''' </summary>
     Public Function Records() As Integer

@@ -4,15 +4,6 @@ Public Class SearchTests
         Return Enumerable.Range(0, CInt(Main.lblSearch_Found.Text)).Select(Function(Row) CStr(Main.dgdEnquire(Row, 0))).ToArray()
     End Function
 
-    Private Shared Function StartWithStamps() As frmMain
-        Program.Install()
-        Dim Main As frmMain = Program.Start()
-        Post("Penny Black", "Great Britain", 0.01, 1840)
-        Post("Queen's Head", "Great Britain", 5, 1901)
-        Post("Inverted Jenny", "United States", 24, 1918)
-        Return Main
-    End Function
-
     <Fact>
     Public Sub SearchOnTwoCriteriaSortedThenClear()
         Using Said As New Dialogs()
