@@ -569,6 +569,7 @@ Partial Public Class frmMain
                 pLoadDBMaintenance("tType", lbxMaint, cboDetails_Type)
         End Select
 
+        gvInputMode = "Browse"
         MaintButtonBrowse()
 
     End Sub

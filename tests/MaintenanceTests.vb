@@ -64,6 +64,28 @@ Public Class MaintenanceTests
     End Sub
 
     <Fact>
+    Public Sub AfterAnUpdateADescriptionPickedFromTheListIsNotChecked()
+        Program.Install()
+        Using Said As New Dialogs()
+            Dim Main As frmMain = Program.Start()
+            Main.MenuItem8.PerformClick()
+            Main.cboMaint.SelectedItem = "Condition"
+            Press(Main.btnMaint_Insert)
+            Main.txtMaint.Text = "Mint NH"
+            Press(Main.btnMaint_Update)
+            Assert.Equal("Record updated!", Said.Last)
+
+            Main.lbxMaint.SelectedItem = "Good"
+            Main.txtMaint.Focus()
+            Press(Main.btnMaint_Edit)
+            Assert.Equal("Record updated!", Said.Last)
+            Assert.False(Main.txtMaint.ReadOnly)
+            Assert.True(Main.btnMaint_Update.Enabled)
+            Main.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DefaultAndUsedDescriptionsStayUnusedOnesAreDeleted()
         Program.Install()
         Using Said As New Dialogs()
