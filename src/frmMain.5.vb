@@ -110,10 +110,10 @@ Partial Public Class frmMain
         Else
 
             ' Old results are cleared before the query runs, so a search that finds nothing leaves
-            ' the grid empty.
+            ' the grid empty and the count at 0.
             dsStamps.Clear()                    'clear current data
             cboEnquire_Type.SelectedIndex = 0   'default add to tree
-            lblSearch_Found.Text = ""
+            lblSearch_Found.Text = "0"
 
             ' The combo text becomes a column name by adding the "R.i" prefix, so list entries
             ' must match column names without that prefix. Group, Type and Condition are shown by

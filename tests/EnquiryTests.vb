@@ -57,6 +57,11 @@ Public Class EnquiryTests
             Press(Main.btnView_Next)
             Assert.Equal("Queen's Head", Main.txtDetails_Title.Text)
             Assert.Equal("1901", Main.txtDetails_Year.Text)
+            Search(Main, "Cost", "equal", "1,000")
+            Assert.Equal("No records found.", Said.Last)
+            Press(Main.btnView_Start)
+            Press(Main.btnView_End)
+            Press(Main.btnView_Next)
             Main.Close()
         End Using
     End Sub
