@@ -191,6 +191,7 @@ Partial Public Class frmMain
     Private Sub SetImage(ByVal FileToDisplay As String)
         Try
             Dim MyImage As New System.Drawing.Bitmap(FileToDisplay)
+            If pbxDetails_Image.Image Is Nothing = False Then pbxDetails_Image.Image.Dispose()
             pbxDetails_Image.Image = MyImage
         Catch
             ' The previous image is disposed before its reference is dropped, which releases its
