@@ -476,6 +476,7 @@ Module DatabaseText
         Dim iCost, iFaceValue, iMarketValue As Double
         Dim iPurchased, iQuantity, iYear As Integer
         Dim sPiece As String
+        Dim fsFileRead As System.IO.StreamReader = Nothing
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
         Dim dbWriteCmd, dbGroupCmd, dbTypeCmd, dbConditionCmd As SqlServerCe.SqlCeCommand
@@ -526,18 +527,18 @@ Module DatabaseText
         ' a failing line stay in the database.
         Try
             Dim iDate As String
-            Dim fsFileRead As System.IO.StreamReader
             fsFileRead = New System.IO.StreamReader(iPath)
             iError = True
             ShowWaitCursor(True)
 
             Do While fsFileRead.Peek >= 0 And iError = True
-                ' Counts every line read, including the blank line that stops the loop. The same
-                ' count is shown as the line number when an error is reported.
+                ' Counts every line read; the blank line that stops the loop is taken off again.
+                ' The same count is shown as the line number when an error is reported.
                 iCountr = iCountr + 1
                 sPiece = fsFileRead.ReadLine
                 ' A blank line ends the import; lines after it are not read.
                 If sPiece = "" Then
+                    iCountr = iCountr - 1
                     iError = False
                 Else
                     ' A separator is appended so the last field on the line ends with a separator
@@ -830,6 +831,8 @@ Module DatabaseText
             ShowWaitCursor(False)
             MsgBox("An error has been encountered." & Chr(13) & " Check format, sequence and number of fields. " & Chr(13) & " Line No:" & iCountr, , gvMsgHeader)
         Finally
+            ' The file is closed on an error too, so it is not left open.
+            If Not fsFileRead Is Nothing Then fsFileRead.Close()
             ' The connection is opened only outside test mode, so it is closed only then.
             If iTestFlag = False Then
                 dbFirstCon.Close()
