@@ -1244,7 +1244,8 @@ Module DatabaseText
             If fDialog.ShowDialog = DialogResult.OK Then
 
                 ShowWaitCursor(True)
-                Dim iWrite As System.IO.StreamWriter = New System.IO.StreamWriter(fDialog.FileName)
+                ' Using closes the file on an error too, so it is not left open.
+                Using iWrite As System.IO.StreamWriter = New System.IO.StreamWriter(fDialog.FileName)
                 If Not iWrite Is Nothing Then
 
                     'Headings
@@ -1316,9 +1317,11 @@ Module DatabaseText
                     ShowWaitCursor(False)
                     MsgBox("File exported successfully.", , gvMsgHeader)
                 End If
+                End Using
             End If
 
         Catch Exception As Exception
+            ShowWaitCursor(False)
             MsgBox(Exception.Message, , gvMsgHeader)
         End Try
 
