@@ -1,12 +1,3 @@
-#Region "Imports"
-
-Imports Microsoft.WindowsCE.Forms
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports System.Data.SqlServerCe
-
-#End Region
-
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 

@@ -1,12 +1,5 @@
-Imports System.IO
-Imports System.Data.SqlServerCe
-Imports System.Drawing.Printing
-Imports System.Drawing.Text
-Imports System.Text.Encoding
-
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-
 
 #Region " Windows Form Designer generated code "
 

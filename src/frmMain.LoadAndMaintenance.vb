@@ -1,11 +1,5 @@
-Imports renvorio.Declarations
-Imports renvorio.DatabaseText
-Imports System.Data.SqlClient
-Imports System.Data.SqlServerCe
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-
-
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 

@@ -1,17 +1,5 @@
-Imports System
-Imports System.Data.SqlServerCe
-Imports System.Math
-Imports Microsoft.VisualBasic
-Imports System.Drawing.Printing
-Imports System.Object
-Imports System.Windows.Forms.DataGridBoolColumn
-Imports System.Drawing.Imaging
-
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
-#Region " Windows Form Designer generated code "
-
-#End Region
 	Private Sub btnInput_Update_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInput_Update.Click
 		Dim lvCost As Double, lvFace As Double, lvMarket As Double
 		Dim lvYear As Integer, lvPurchased As Integer, lvQuantity As Integer

@@ -1,6 +1,3 @@
-Imports System.Data.SqlClient
-Imports System.Data.SqlServerCe
-
 Partial Public Class frmMain
 	Inherits System.Windows.Forms.Form
     ''' <summary>

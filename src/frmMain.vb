@@ -1,21 +1,5 @@
-#Region "Imports statements"
-
-Imports System
-Imports System.Drawing.Printing
-Imports System.EventArgs
-Imports System.Windows.Forms
-Imports System.Data.Common
-Imports System.Data.SqlServerCe
-Imports System.Windows.Forms.Clipboard
-
-#End Region
-
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
-
-#Region " Windows Form Designer generated code "
-
-#End Region
 
     ''' <summary>
     ''' Entry point. Application.Run shows this form and runs the message loop until the form
@@ -33,7 +17,6 @@ Partial Public Class frmMain
     Friend WithEvents mitFile As System.Windows.Forms.MenuItem
     Friend WithEvents mitExit As System.Windows.Forms.MenuItem
 
-
 #Region " Main Menu "
     ''' <summary>
     ''' The WithEvents fields declared in this class are Nothing until InitializeComponent
@@ -45,7 +28,6 @@ Partial Public Class frmMain
         InitializeComponent()
 
     End Sub
-
 
     ''' <summary>
     ''' This override only forwards to the base form, which does the disposal. The disposing
@@ -91,29 +73,10 @@ Partial Public Class frmMain
     Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
     Friend WithEvents MenuItem2 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem3 As System.Windows.Forms.MenuItem
-#Region " Main Menu "
-#End Region
-
-#Region " Post Form "
-#End Region
-
-#Region " Enquire Form "
-
-#End Region
 
     Friend WithEvents MenuItem4 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
-#Region " Main Menu "
 
-#End Region
-
-#Region " Post Form "
-
-#End Region
-
-#Region " Enquire Form "
-
-#End Region
     Friend WithEvents MenuItem6 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
     Friend WithEvents cboEnquire_Type As System.Windows.Forms.ComboBox
@@ -153,7 +116,6 @@ Partial Public Class frmMain
     Friend WithEvents MenuItem9 As System.Windows.Forms.MenuItem
     Friend WithEvents cboMaint As System.Windows.Forms.ComboBox
 
-
 #Region " Enquire Form "
     Friend WithEvents btnView_Next As System.Windows.Forms.Button
     Friend WithEvents btnView_prior As System.Windows.Forms.Button
@@ -177,24 +139,11 @@ Partial Public Class frmMain
     Friend WithEvents btnView_End As System.Windows.Forms.Button
 
 #Region " Enquire Form "
-#End Region
-
-#Region " Enquire Form "
-#End Region
-
-#Region " Enquire Form "
-#End Region
-
-
-#Region " Enquire Form "
-#End Region
-#Region " Enquire Form "
     ''' <summary>
     ''' Binding position over the data shown in the grid. Position runs from 0 to Count - 1 and
     ''' is -1 when the list is empty, so check Count before reading the current row.
     ''' </summary>
     Private myCurrencyManager As System.Windows.Forms.CurrencyManager
-
 
 #End Region
 End Class 'frmMain
