@@ -7,9 +7,9 @@ Partial Public Class frmMain
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmMain))
         Me.mmuMain = New System.Windows.Forms.MainMenu
         Me.mitFile = New System.Windows.Forms.MenuItem
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mitAbout = New System.Windows.Forms.MenuItem
         Me.MenuItem7 = New System.Windows.Forms.MenuItem
-        Me.MenuItem6 = New System.Windows.Forms.MenuItem
+        Me.mitDatabase = New System.Windows.Forms.MenuItem
         Me.MenuItem5 = New System.Windows.Forms.MenuItem
         Me.mitImport = New System.Windows.Forms.MenuItem
         Me.MenuItem9 = New System.Windows.Forms.MenuItem
@@ -20,8 +20,8 @@ Partial Public Class frmMain
         Me.MenuItem2 = New System.Windows.Forms.MenuItem
         Me.mitSearch = New System.Windows.Forms.MenuItem
         Me.MenuItem3 = New System.Windows.Forms.MenuItem
-        Me.MenuItem4 = New System.Windows.Forms.MenuItem
-        Me.MenuItem8 = New System.Windows.Forms.MenuItem
+        Me.mitPost = New System.Windows.Forms.MenuItem
+        Me.mitMaint = New System.Windows.Forms.MenuItem
         Me.tbrMain = New System.Windows.Forms.ToolBar
         Me.tbbSearch = New System.Windows.Forms.ToolBarButton
         Me.tbbEnquire = New System.Windows.Forms.ToolBarButton
@@ -149,26 +149,26 @@ Partial Public Class frmMain
         '
         'mitFile
         '
-        Me.mitFile.MenuItems.Add(Me.MenuItem1)
+        Me.mitFile.MenuItems.Add(Me.mitAbout)
         Me.mitFile.MenuItems.Add(Me.MenuItem7)
-        Me.mitFile.MenuItems.Add(Me.MenuItem6)
+        Me.mitFile.MenuItems.Add(Me.mitDatabase)
         Me.mitFile.MenuItems.Add(Me.MenuItem5)
         Me.mitFile.MenuItems.Add(Me.mitImport)
         Me.mitFile.MenuItems.Add(Me.MenuItem9)
         Me.mitFile.MenuItems.Add(Me.mitExit)
         Me.mitFile.Text = "System"
         '
-        'MenuItem1
+        'mitAbout
         '
-        Me.MenuItem1.Text = "About"
+        Me.mitAbout.Text = "About"
         '
         'MenuItem7
         '
         Me.MenuItem7.Text = "-"
         '
-        'MenuItem6
+        'mitDatabase
         '
-        Me.MenuItem6.Text = "Database Options"
+        Me.mitDatabase.Text = "Database Options"
         '
         'MenuItem5
         '
@@ -193,8 +193,8 @@ Partial Public Class frmMain
         Me.mitAction.MenuItems.Add(Me.MenuItem2)
         Me.mitAction.MenuItems.Add(Me.mitSearch)
         Me.mitAction.MenuItems.Add(Me.MenuItem3)
-        Me.mitAction.MenuItems.Add(Me.MenuItem4)
-        Me.mitAction.MenuItems.Add(Me.MenuItem8)
+        Me.mitAction.MenuItems.Add(Me.mitPost)
+        Me.mitAction.MenuItems.Add(Me.mitMaint)
         Me.mitAction.Text = "Action"
         '
         'mitView
@@ -217,13 +217,13 @@ Partial Public Class frmMain
         '
         Me.MenuItem3.Text = "-"
         '
-        'MenuItem4
+        'mitPost
         '
-        Me.MenuItem4.Text = "Postings"
+        Me.mitPost.Text = "Postings"
         '
-        'MenuItem8
+        'mitMaint
         '
-        Me.MenuItem8.Text = "Maintenance"
+        Me.mitMaint.Text = "Maintenance"
         '
         'tbrMain
         '

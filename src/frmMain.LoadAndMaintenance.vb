@@ -378,25 +378,25 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
+    Private Sub mitPost_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitPost.Click
         EnqButtonBrowse()
         gvInputMode = "Browse"
 
         Me.ShowPanel(pnlPost)
     End Sub
 
-    Private Sub MenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem1.Click
+    Private Sub mitAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitAbout.Click
         Me.ShowPanel(pnlAbout)
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
+    Private Sub mitDatabase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitDatabase.Click
         ClearSearch()
-        ' The posting form opens without blocking, so this form stays usable behind it.
-        Dim frmPosting As New frmDB
-        frmPosting.Show()
+        ' The database options form opens without blocking, so this form stays usable behind it.
+        Dim frmDatabase As New frmDB
+        frmDatabase.Show()
     End Sub
 
-    Private Sub MenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem8.Click
+    Private Sub mitMaint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mitMaint.Click
         ' This does the same as toolbar button 4, but without clearing view details.
         cboMaint.SelectedIndex = 0
         gvInputMode = "Browse"

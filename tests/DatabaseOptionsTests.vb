@@ -1,7 +1,7 @@
 Public Class DatabaseOptionsTests
 
     Private Shared Function OpenOptions(ByVal Main As frmMain) As frmDB
-        Main.MenuItem6.PerformClick()
+        Main.mitDatabase.PerformClick()
         Return Application.OpenForms.OfType(Of frmDB)().Last()
     End Function
 

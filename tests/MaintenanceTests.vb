@@ -5,7 +5,7 @@ Public Class MaintenanceTests
         Program.Install()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem8.PerformClick()
+            Main.mitMaint.PerformClick()
             Main.cboMaint.SelectedItem = "Group"
             Press(Main.btnMaint_Insert)
             Main.txtMaint.Text = "Strip"
@@ -14,7 +14,7 @@ Public Class MaintenanceTests
             Assert.Contains("Strip", Main.lbxMaint.Items.Cast(Of String)())
             Assert.Contains("Strip", Main.cboDetails_Group.Items.Cast(Of String)())
 
-            Main.MenuItem4.PerformClick()
+            Main.mitPost.PerformClick()
             Press(Main.btnInput_Insert)
             Main.txtDetails_Title.Text = "Seahorses"
             Main.cboDetails_Group.SelectedItem = "Strip"
@@ -36,7 +36,7 @@ Public Class MaintenanceTests
         Program.Install()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem8.PerformClick()
+            Main.mitMaint.PerformClick()
             Main.cboMaint.SelectedItem = "Condition"
             Press(Main.btnMaint_Insert)
             Main.txtMaint.Text = "good"
@@ -68,7 +68,7 @@ Public Class MaintenanceTests
         Program.Install()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem8.PerformClick()
+            Main.mitMaint.PerformClick()
             Main.cboMaint.SelectedItem = "Condition"
             Press(Main.btnMaint_Insert)
             Main.txtMaint.Text = "Mint NH"
@@ -91,7 +91,7 @@ Public Class MaintenanceTests
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
             pUpdateDbDetails("Insert", "", "", "", 1, 0, "", "Airmail", 0, "", 1, "", "", 0, 0, 0, "", "", 5, 0, "", 0)
-            Main.MenuItem8.PerformClick()
+            Main.mitMaint.PerformClick()
             Main.cboMaint.SelectedItem = "Type"
             Main.lbxMaint.SelectedItem = "<NA>"
             Press(Main.btnMaint_Edit)

@@ -17,7 +17,7 @@ Public Class PostingTests
         Dim Picture As String = NewPicture()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem4.PerformClick()
+            Main.mitPost.PerformClick()
             Press(Main.btnInput_Insert)
             Main.txtDetails_Title.Text = "Penny Black"
             Main.txtDetails_Country.Text = "Great Britain"
@@ -71,7 +71,7 @@ Public Class PostingTests
         Program.Install()
         Using Said As New Dialogs()
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem4.PerformClick()
+            Main.mitPost.PerformClick()
             For Each Action As Button In {Main.btnInput_Edit, Main.btnInput_Delete, Main.btnInput_Duplicate}
                 Press(Action)
             Next
@@ -102,7 +102,7 @@ Public Class PostingTests
             Search(Main, "Description", "contains", "Penny")
             Main.mitView.PerformClick()
             Press(Main.btnView_Start)
-            Main.MenuItem4.PerformClick()
+            Main.mitPost.PerformClick()
             Press(Main.btnInput_Edit)
             Main.txtDetails_Title.Text = "Penny Red"
             Main.cboDetails_Group.SelectedItem = "Block"
@@ -116,7 +116,7 @@ Public Class PostingTests
             Main.mitView.PerformClick()
             Press(Main.btnView_Start)
             Assert.Equal("Penny Red", Main.txtDetails_Title.Text)
-            Main.MenuItem4.PerformClick()
+            Main.mitPost.PerformClick()
             Press(Main.btnInput_Duplicate)
             Main.txtDetails_Country.Text = "Ireland"
             Press(Main.btnInput_Update)
@@ -146,7 +146,7 @@ Public Class PostingTests
         Dim Picture As String = NewPicture()
         Using Said As New Dialogs(Picture)
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem4.PerformClick()
+            Main.mitPost.PerformClick()
             Press(Main.btnInput_Insert)
             Main.tclDetails.SelectedIndex = 3
             Press(Main.btnDetails_Browse)

@@ -13,7 +13,7 @@ Public Class StartTests
             For Each Table As String In {"tGroup", "tType", "tCondition"}
                 Assert.Equal(1, fRetrieveId(Table, "i" & Table.Substring(1) & "Id", "<NA>", "iDescription"))
             Next
-            Main.MenuItem1.PerformClick()
+            Main.mitAbout.PerformClick()
             Assert.Equal("Trial Version (1.02)", Main.lblAbout.Text)
             Main.Close()
         End Using

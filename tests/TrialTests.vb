@@ -5,7 +5,7 @@ Public Class TrialTests
         Program.Install()
         Using Said As New Dialogs("123-456-789")
             Dim Main As frmMain = Program.Start()
-            Main.MenuItem1.PerformClick()
+            Main.mitAbout.PerformClick()
             Press(Main.btn_Registration)
             Assert.Equal({"Serial No.", "Incorrect serial No."}, Said.Said.Skip(1))
             Assert.Equal("Trial Version (1.02)", Main.lblAbout.Text)
