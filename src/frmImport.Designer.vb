@@ -22,8 +22,8 @@ Partial Class frmImport
     Friend WithEvents cbxInOut_Gum As System.Windows.Forms.CheckBox
     Friend WithEvents cbxInOut_Hinged As System.Windows.Forms.CheckBox
     Friend WithEvents cbxInOut_Group As System.Windows.Forms.CheckBox
-    Friend WithEvents cboInOut_Market As System.Windows.Forms.CheckBox
-    Friend WithEvents cboInOut_Cost As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxInOut_Market As System.Windows.Forms.CheckBox
+    Friend WithEvents cbxInOut_Cost As System.Windows.Forms.CheckBox
     Friend WithEvents pnlInOut As System.Windows.Forms.Panel
     Friend WithEvents cbxInOut_Image As System.Windows.Forms.CheckBox
     Friend WithEvents btnInOut_Act As System.Windows.Forms.Button
@@ -39,8 +39,8 @@ Partial Class frmImport
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(frmImport))
         Me.pnlInOut = New System.Windows.Forms.Panel()
-        Me.cboInOut_Cost = New System.Windows.Forms.CheckBox()
-        Me.cboInOut_Market = New System.Windows.Forms.CheckBox()
+        Me.cbxInOut_Cost = New System.Windows.Forms.CheckBox()
+        Me.cbxInOut_Market = New System.Windows.Forms.CheckBox()
         Me.cbxInOut_Image = New System.Windows.Forms.CheckBox()
         Me.btnInOut_Act = New System.Windows.Forms.Button()
         Me.btnInOut_File = New System.Windows.Forms.Button()
@@ -71,7 +71,7 @@ Partial Class frmImport
         '
         Me.pnlInOut.BackColor = System.Drawing.Color.Khaki
         Me.pnlInOut.Controls.Add(Me.btnInOut_File)
-        Me.pnlInOut.Controls.Add(Me.cboInOut_Market)
+        Me.pnlInOut.Controls.Add(Me.cbxInOut_Market)
         Me.pnlInOut.Controls.Add(Me.cbxInOut_Image)
         Me.pnlInOut.Controls.Add(Me.btnInOut_Act)
         Me.pnlInOut.Controls.Add(Me.txtInOut_Path)
@@ -96,24 +96,24 @@ Partial Class frmImport
         Me.pnlInOut.Controls.Add(Me.cbxInOut_Description)
         Me.pnlInOut.Controls.Add(Me.Label18)
         Me.pnlInOut.Controls.Add(Me.pbxInOut_Import)
-        Me.pnlInOut.Controls.Add(Me.cboInOut_Cost)
+        Me.pnlInOut.Controls.Add(Me.cbxInOut_Cost)
         Me.pnlInOut.Size = New System.Drawing.Size(256, 297)
         '
-        'cboInOut_Cost
+        'cbxInOut_Cost
         '
-        Me.cboInOut_Cost.Checked = True
-        Me.cboInOut_Cost.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.cboInOut_Cost.Location = New System.Drawing.Point(128, 43)
-        Me.cboInOut_Cost.Size = New System.Drawing.Size(104, 20)
-        Me.cboInOut_Cost.Text = "Cost Value"
+        Me.cbxInOut_Cost.Checked = True
+        Me.cbxInOut_Cost.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.cbxInOut_Cost.Location = New System.Drawing.Point(128, 43)
+        Me.cbxInOut_Cost.Size = New System.Drawing.Size(104, 20)
+        Me.cbxInOut_Cost.Text = "Cost Value"
         '
-        'cboInOut_Market
+        'cbxInOut_Market
         '
-        Me.cboInOut_Market.Checked = True
-        Me.cboInOut_Market.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.cboInOut_Market.Location = New System.Drawing.Point(16, 214)
-        Me.cboInOut_Market.Size = New System.Drawing.Size(112, 20)
-        Me.cboInOut_Market.Text = "Market Value"
+        Me.cbxInOut_Market.Checked = True
+        Me.cbxInOut_Market.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.cbxInOut_Market.Location = New System.Drawing.Point(16, 214)
+        Me.cbxInOut_Market.Size = New System.Drawing.Size(112, 20)
+        Me.cbxInOut_Market.Text = "Market Value"
         '
         'cbxInOut_Image
         '

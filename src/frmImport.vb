@@ -16,7 +16,7 @@ Public Class frmImport
 
 #Region "Form Load"
 
-    Private Sub frmSearch_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' btnInOut_Act_Click compares this caption with "Import", so changing the text here also
         ' turns off the import.
@@ -66,8 +66,8 @@ Public Class frmImport
                                        cbxInOut_Group.Checked, cbxInOut_Hinged.Checked, _
                                        cbxInOut_Gum.Checked, cbxInOut_Cancel.Checked, _
                                        cbxInOut_Colour.Checked, cbxInOut_Faults.Checked, _
-                                       cbxInOut_Face.Checked, cboInOut_Market.Checked, _
-                                       cboInOut_Cost.Checked, cbxInOut_Purchased.Checked, _
+                                       cbxInOut_Face.Checked, cbxInOut_Market.Checked, _
+                                       cbxInOut_Cost.Checked, cbxInOut_Purchased.Checked, _
                                        cbxInOut_Quantity.Checked, cbxInOut_Catalog.Checked, _
                                        cbxInOut_Year.Checked, cbxInOut_Topic.Checked, _
                                        cbxInOut_Remarks.Checked, cbxInOut_Image.Checked)
@@ -93,8 +93,8 @@ Public Class frmImport
                                        cbxInOut_Group.Checked, cbxInOut_Hinged.Checked, _
                                        cbxInOut_Gum.Checked, cbxInOut_Cancel.Checked, _
                                        cbxInOut_Colour.Checked, cbxInOut_Faults.Checked, _
-                                       cbxInOut_Face.Checked, cboInOut_Market.Checked, _
-                                       cboInOut_Cost.Checked, cbxInOut_Purchased.Checked, _
+                                       cbxInOut_Face.Checked, cbxInOut_Market.Checked, _
+                                       cbxInOut_Cost.Checked, cbxInOut_Purchased.Checked, _
                                        cbxInOut_Quantity.Checked, cbxInOut_Catalog.Checked, _
                                        cbxInOut_Year.Checked, cbxInOut_Topic.Checked, _
                                        cbxInOut_Remarks.Checked, cbxInOut_Image.Checked)
