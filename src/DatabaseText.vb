@@ -96,7 +96,7 @@ Module DatabaseText
     ''' the highest cost, 4 the earliest year, and 5 the highest record id less 10. Any other value
     ''' leaves the command text empty, which fails and returns "".
     ''' </summary>
-    Public Function pLoadRdStats(ByVal MySQL As Integer) As String
+    Public Function pLoadRdStats(ByVal MyEnquiry As Integer) As String
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
         Dim dbFirstCmd As SqlServerCe.SqlCeCommand
@@ -104,7 +104,7 @@ Module DatabaseText
         dbFirstCon = New SqlServerCe.SqlCeConnection("DataSource=" & gvCurrentDatabase)
         dbFirstCmd = dbFirstCon.CreateCommand
 
-        Select Case MySQL
+        Select Case MyEnquiry
 
             Case 1
                 dbFirstCmd.CommandText = "Select Max(iFace_Value) from trecords"
@@ -155,10 +155,10 @@ Module DatabaseText
         Dim dbFirstCommand1 As SqlServerCe.SqlCeCommand
         Dim dbFirstCommand2 As SqlServerCe.SqlCeCommand
         Dim dbFirstCommand3 As SqlServerCe.SqlCeCommand
-        Dim datbFirstEngine As SqlServerCe.SqlCeEngine
+        Dim dbFirstEngine As SqlServerCe.SqlCeEngine
         Dim CreateTable As String
 
-        datbFirstEngine = New SqlServerCe.SqlCeEngine("DataSource=" & gvCurrentFolder & DatabaseName)
+        dbFirstEngine = New SqlServerCe.SqlCeEngine("DataSource=" & gvCurrentFolder & DatabaseName)
 
         dbFirstConnection = New SqlServerCe.SqlCeConnection("DataSource=" & gvCurrentFolder & DatabaseName)
         dbFirstCommand = dbFirstConnection.CreateCommand
@@ -167,7 +167,7 @@ Module DatabaseText
         dbFirstCommand3 = dbFirstConnection.CreateCommand
 
         Try
-            datbFirstEngine.CreateDatabase()
+            dbFirstEngine.CreateDatabase()
             dbFirstConnection.Open()
 
             ' The lookup tables are created before tRecords. No foreign key links them, so
@@ -470,12 +470,12 @@ Module DatabaseText
 
         Dim iCtr As Short
         Dim iCountr As Integer = 0
-        Dim iError As Boolean
+        Dim iReading As Boolean
         Dim iCancellation, iCatalog, iColour, iDescription, iFaults, iGum, iHinged, iCountry, iRemarks, iTopic, iImage As String
         Dim iConditionId, iGroupId, iTypeId As Integer
         Dim iCost, iFaceValue, iMarketValue As Double
         Dim iPurchased, iQuantity, iYear As Integer
-        Dim sPiece As String
+        Dim sLine As String
         Dim fsFileRead As System.IO.StreamReader = Nothing
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
@@ -526,36 +526,36 @@ Module DatabaseText
         ' Each line is inserted as soon as it is parsed, with no transaction. Rows written before
         ' a failing line stay in the database.
         Try
-            Dim iDate As String
+            Dim iField As String
             fsFileRead = New System.IO.StreamReader(iPath)
-            iError = True
+            iReading = True
             ShowWaitCursor(True)
 
-            Do While fsFileRead.Peek >= 0 And iError = True
+            Do While fsFileRead.Peek >= 0 And iReading = True
                 ' Counts every line read; the blank line that stops the loop is taken off again.
                 ' The same count is shown as the line number when an error is reported.
                 iCountr = iCountr + 1
-                sPiece = fsFileRead.ReadLine
+                sLine = fsFileRead.ReadLine
                 ' A blank line ends the import; lines after it are not read.
-                If sPiece = "" Then
+                If sLine = "" Then
                     iCountr = iCountr - 1
-                    iError = False
+                    iReading = False
                 Else
                     ' A separator is appended so the last field on the line ends with a separator
                     ' like every other field.
-                    sPiece &= iSeperator
+                    sLine &= iSeperator
 
                     'Take note of sequence.
 
                     iCtr = 1
                     ' Description
-                    iDescription = fGetPiece(sPiece, iCtr, iSeperator)
+                    iDescription = fGetPiece(sLine, iCtr, iSeperator)
                     'Country
                     If iCountryFlag Then
                         iCtr = iCtr + 1
                         ' Text fields are cut before insert: most to 30 characters, Topic to 50,
                         ' Remarks to 100 and Image to 200. Description is not cut.
-                        iCountry = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iCountry = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iCountry = ""
                     End If
@@ -563,10 +563,10 @@ Module DatabaseText
                     'Type
                     If iTypeFlag Then
                         iCtr = iCtr + 1
-                        iDate = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iField = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
 
                         If iTestFlag = False Then
-                            dbTypeCmd.Parameters("iDescription").Value = iDate
+                            dbTypeCmd.Parameters("iDescription").Value = iField
                             dbTypeCmd.Prepare()
                             ' ExecuteScalar returns Nothing when no row has this description.
                             ' Nothing converts to 0, which then falls back to id 1 below. So
@@ -588,11 +588,11 @@ Module DatabaseText
                     'Condition
                     If iConditionFlag Then
                         iCtr = iCtr + 1
-                        iDate = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iField = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
 
 
                         If iTestFlag = False Then
-                            dbConditionCmd.Parameters("iDescription").Value = iDate
+                            dbConditionCmd.Parameters("iDescription").Value = iField
                             dbConditionCmd.Prepare()
                             iConditionId = dbConditionCmd.ExecuteScalar
                         End If
@@ -608,10 +608,10 @@ Module DatabaseText
                     'Group
                     If iGroupFlag Then
                         iCtr = iCtr + 1
-                        iDate = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iField = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
 
                         If iTestFlag = False Then
-                            dbGroupCmd.Parameters("iDescription").Value = iDate
+                            dbGroupCmd.Parameters("iDescription").Value = iField
                             dbGroupCmd.Prepare()
                             iGroupId = dbGroupCmd.ExecuteScalar
                         End If
@@ -627,7 +627,7 @@ Module DatabaseText
                     'Hinged
                     If iHingedFlag Then
                         iCtr = iCtr + 1
-                        iHinged = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iHinged = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iHinged = ""
                     End If
@@ -635,7 +635,7 @@ Module DatabaseText
                     'Gum
                     If iGumFlag Then
                         iCtr = iCtr + 1
-                        iGum = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iGum = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iGum = ""
                     End If
@@ -643,7 +643,7 @@ Module DatabaseText
                     'Cancellation
                     If iCancellationFlag Then
                         iCtr = iCtr + 1
-                        iCancellation = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iCancellation = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iCancellation = ""
                     End If
@@ -651,7 +651,7 @@ Module DatabaseText
                     'Colour
                     If iColourFlag Then
                         iCtr = iCtr + 1
-                        iColour = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iColour = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iColour = ""
                     End If
@@ -659,7 +659,7 @@ Module DatabaseText
                     'Faults
                     If iFaultsFlag Then
                         iCtr = iCtr + 1
-                        iFaults = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iFaults = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iFaults = ""
                     End If
@@ -667,10 +667,10 @@ Module DatabaseText
                     'Face
                     If iFaceValueFlag Then
                         iCtr = iCtr + 1
-                        iDate = fGetPiece(sPiece, iCtr, iSeperator)
+                        iField = fGetPiece(sLine, iCtr, iSeperator)
                         ' A non-numeric amount imports as 0 rather than stopping the import.
-                        If IsNumeric(iDate) Then
-                            iFaceValue = CDbl(iDate)
+                        If IsNumeric(iField) Then
+                            iFaceValue = CDbl(iField)
                         Else
                             iFaceValue = 0
                         End If
@@ -681,9 +681,9 @@ Module DatabaseText
                     'Market
                     If iMarketValueFlag Then
                         iCtr = iCtr + 1
-                        iDate = fGetPiece(sPiece, iCtr, iSeperator)
-                        If IsNumeric(iDate) Then
-                            iMarketValue = CDbl(iDate)
+                        iField = fGetPiece(sLine, iCtr, iSeperator)
+                        If IsNumeric(iField) Then
+                            iMarketValue = CDbl(iField)
                         Else
                             iMarketValue = 0
                         End If
@@ -694,9 +694,9 @@ Module DatabaseText
                     'Cost
                     If iCostFlag Then
                         iCtr = iCtr + 1
-                        iDate = fGetPiece(sPiece, iCtr, iSeperator)
-                        If IsNumeric(iDate) Then
-                            iCost = CDbl(iDate)
+                        iField = fGetPiece(sLine, iCtr, iSeperator)
+                        If IsNumeric(iField) Then
+                            iCost = CDbl(iField)
                         Else
                             iCost = 0
                         End If
@@ -707,11 +707,11 @@ Module DatabaseText
                     'Purchased
                     If iPurchasedFlag Then
                         iCtr = iCtr + 1
-                        iDate = fGetPiece(sPiece, iCtr, iSeperator)
-                        If IsNumeric(iDate) Then
+                        iField = fGetPiece(sLine, iCtr, iSeperator)
+                        If IsNumeric(iField) Then
                             ' Numeric text outside the Integer range makes CInt throw. The import
                             ' stops there, and the generic handler reports the line number.
-                            iPurchased = CInt(iDate)
+                            iPurchased = CInt(iField)
                         Else
                             iPurchased = 0
                         End If
@@ -722,9 +722,9 @@ Module DatabaseText
                     'Quantity
                     If iQuantityFlag Then
                         iCtr = iCtr + 1
-                        iDate = fGetPiece(sPiece, iCtr, iSeperator)
-                        If IsNumeric(iDate) Then
-                            iQuantity = CInt(iDate)
+                        iField = fGetPiece(sLine, iCtr, iSeperator)
+                        If IsNumeric(iField) Then
+                            iQuantity = CInt(iField)
                         Else
                             iQuantity = 0
                         End If
@@ -736,7 +736,7 @@ Module DatabaseText
                     'Catalog
                     If iCatalogFlag Then
                         iCtr = iCtr + 1
-                        iCatalog = Left(fGetPiece(sPiece, iCtr, iSeperator), 30)
+                        iCatalog = Left(fGetPiece(sLine, iCtr, iSeperator), 30)
                     Else
                         iCatalog = ""
                     End If
@@ -744,9 +744,9 @@ Module DatabaseText
                     'Year
                     If iYearFlag Then
                         iCtr = iCtr + 1
-                        iDate = fGetPiece(sPiece, iCtr, iSeperator)
-                        If IsNumeric(iDate) Then
-                            iYear = CInt(iDate)
+                        iField = fGetPiece(sLine, iCtr, iSeperator)
+                        If IsNumeric(iField) Then
+                            iYear = CInt(iField)
                         Else
                             iYear = 0
                         End If
@@ -757,7 +757,7 @@ Module DatabaseText
                     'Topic
                     If iTopicFlag Then
                         iCtr = iCtr + 1
-                        iTopic = Left(fGetPiece(sPiece, iCtr, iSeperator), 50)
+                        iTopic = Left(fGetPiece(sLine, iCtr, iSeperator), 50)
                     Else
                         iTopic = ""
                     End If
@@ -765,7 +765,7 @@ Module DatabaseText
                     'Remarks
                     If iRemarksFlag Then
                         iCtr = iCtr + 1
-                        iRemarks = Left(fGetPiece(sPiece, iCtr, iSeperator), 100)
+                        iRemarks = Left(fGetPiece(sLine, iCtr, iSeperator), 100)
                     Else
                         iRemarks = ""
                     End If
@@ -773,13 +773,13 @@ Module DatabaseText
                     'Image
                     If iImageFlag Then
                         iCtr = iCtr + 1
-                        iImage = Left(fGetPiece(sPiece, iCtr, iSeperator), 200)
+                        iImage = Left(fGetPiece(sLine, iCtr, iSeperator), 200)
                     Else
                         iImage = ""
                     End If
 
 
-                    If iError = True And iTestFlag = False Then
+                    If iReading = True And iTestFlag = False Then
                         dbWriteCmd.Parameters("iDescription").Value = iDescription
                         dbWriteCmd.Parameters("iCountry").Value = iCountry
                         dbWriteCmd.Parameters("iTypeId").Value = iTypeId
@@ -849,11 +849,11 @@ Module DatabaseText
     End Function
 
     ''' <summary>
-    ''' Checks that MyWorkLossValue is not already in column MyWorkLoss of MyTableName. MyField must
+    ''' Checks that MyWhereValue is not already in column MyWhereField of MyTableName. MyField must
     ''' select the record id, since it is compared with MyRecordId. On an error the function returns
     ''' False, its default value, after showing the message.
     ''' </summary>
-    Public Function fCheckRecord(ByVal MyTableName As String, ByVal MyField As String, ByVal MyWorkLossValue As String, ByVal MyWorkLoss As String, ByVal MyRecordId As Integer) As Boolean
+    Public Function fCheckRecord(ByVal MyTableName As String, ByVal MyField As String, ByVal MyWhereValue As String, ByVal MyWhereField As String, ByVal MyRecordId As Integer) As Boolean
 
         Dim iCheck As Integer
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
@@ -863,8 +863,8 @@ Module DatabaseText
         dbFirstCmd = dbFirstCon.CreateCommand
 
         With dbFirstCmd
-            .CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyWorkLoss & "=?"
-            .Parameters.Add(New SqlServerCe.SqlCeParameter("MyWorkLossValue", If(MyWorkLossValue, "")))
+            .CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyWhereField & "=?"
+            .Parameters.Add(New SqlServerCe.SqlCeParameter("MyWhereValue", If(MyWhereValue, "")))
         End With
 
         Try
@@ -894,10 +894,10 @@ Module DatabaseText
     End Function
 
     ''' <summary>
-    ''' Returns MyField from the first row whose MyWorkLoss equals MyWorkLossValue. It returns 0
+    ''' Returns MyField from the first row whose MyWhereField equals MyWhereValue. It returns 0
     ''' when no row matches or an error occurs.
     ''' </summary>
-    Public Function fRetrieveId(ByVal MyTableName As String, ByVal MyField As String, ByVal MyWorkLossValue As String, ByVal MyWorkLoss As String) As Integer
+    Public Function fRetrieveId(ByVal MyTableName As String, ByVal MyField As String, ByVal MyWhereValue As String, ByVal MyWhereField As String) As Integer
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
         Dim dbFirstCmd As SqlServerCe.SqlCeCommand
@@ -906,8 +906,8 @@ Module DatabaseText
         dbFirstCmd = dbFirstCon.CreateCommand
 
         With dbFirstCmd
-            .CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyWorkLoss & "=?"
-            .Parameters.Add(New SqlServerCe.SqlCeParameter("MyWorkLossValue", If(MyWorkLossValue, "")))
+            .CommandText = "Select " & MyField & " from " & MyTableName & " Where " & MyWhereField & "=?"
+            .Parameters.Add(New SqlServerCe.SqlCeParameter("MyWhereValue", If(MyWhereValue, "")))
         End With
 
         Try
@@ -928,10 +928,10 @@ Module DatabaseText
 
     ''' <summary>
     ''' Inserts MyFieldValue as a new row when MyInputType is "Insert". Any other value updates the
-    ''' rows where MyWorkLoss equals MyWorkLossValue. Table and column names go into the SQL as
+    ''' rows where MyWhereField equals MyWhereValue. Table and column names go into the SQL as
     ''' given.
     ''' </summary>
-    Public Sub pUpdateDbMaintenance(ByVal MyInputType As String, ByVal MyTableName As String, ByVal MyField As String, ByVal MyFieldValue As String, ByVal MyWorkLossValue As String, ByVal MyWorkLoss As String)
+    Public Sub pUpdateDbMaintenance(ByVal MyInputType As String, ByVal MyTableName As String, ByVal MyField As String, ByVal MyFieldValue As String, ByVal MyWhereValue As String, ByVal MyWhereField As String)
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
         Dim dbFirstCmd As SqlServerCe.SqlCeCommand
@@ -942,12 +942,12 @@ Module DatabaseText
         If MyInputType = "Insert" Then
             dbFirstCmd.CommandText = "Insert into " & MyTableName & " ( " & MyField & " ) Values ( ?)"
         Else
-            dbFirstCmd.CommandText = "Update " & MyTableName & " Set " & MyField & "=? Where " & MyWorkLoss & "=?"
+            dbFirstCmd.CommandText = "Update " & MyTableName & " Set " & MyField & "=? Where " & MyWhereField & "=?"
         End If
         ' Parameters are positional, so the field value must be added before the Where value.
         dbFirstCmd.Parameters.Add(New SqlServerCe.SqlCeParameter("MyFieldValue", If(MyFieldValue, "")))
         If MyInputType <> "Insert" Then
-            dbFirstCmd.Parameters.Add(New SqlServerCe.SqlCeParameter("MyWorkLossValue", If(MyWorkLossValue, "")))
+            dbFirstCmd.Parameters.Add(New SqlServerCe.SqlCeParameter("MyWhereValue", If(MyWhereValue, "")))
         End If
 
         Try
@@ -998,11 +998,11 @@ Module DatabaseText
     End Function
 
     ''' <summary>
-    ''' Compacts the current database in place. With MyValue True it first copies the database to
+    ''' Compacts the current database in place. With MyBackup True it first copies the database to
     ''' "bk_" plus the database name in gvCurrentFolder. Errors return False without a message, so
     ''' the caller has to report them.
     ''' </summary>
-    Public Function pCompactDb(ByVal MyValue As Boolean) As Boolean
+    Public Function pCompactDb(ByVal MyBackup As Boolean) As Boolean
 
         Dim dbFirstEngine As SqlServerCe.SqlCeEngine
         Dim iMsg As String
@@ -1012,7 +1012,7 @@ Module DatabaseText
         Try
             ShowWaitCursor(True)
             iMsg = "Database compacted successfully!'"
-            If MyValue = True Then
+            If MyBackup = True Then
                 ' File.Copy does not overwrite, so an earlier backup is deleted first.
                 If System.IO.File.Exists(gvCurrentFolder & "bk_" & gvDatabaseName) = True Then
                     System.IO.File.Delete(gvCurrentFolder & "bk_" & gvDatabaseName)
