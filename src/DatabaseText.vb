@@ -1055,13 +1055,10 @@ Module DatabaseText
     Public Sub pUpdateDbDetails(ByVal iUpdateType As String, ByVal iCancellation As String, ByVal iCatalog As String, ByVal iColour As String, ByVal iConditionId As Integer, ByVal iCost As Double, ByVal iCountry As String, ByVal iDescription As String, ByVal iFaceValue As Double, ByVal iFaults As String, ByVal iGroupId As Integer, ByVal iGum As String, ByVal iHinged As String, ByVal iMarketValue As Double, ByVal iPurchased As Integer, ByVal iQuantity As Integer, ByVal iRemarks As String, ByVal iTopic As String, ByVal iTypeid As Integer, ByVal iYear As Integer, ByVal iImage As String, ByVal iRecordId As Integer)
 
         Dim dbFirstCon As SqlServerCe.SqlCeConnection
-        Dim dbFirstCmd As SqlServerCe.SqlCeCommand
         Dim dbUpdateCmd As SqlServerCe.SqlCeCommand 'For registry of items.
 
         dbFirstCon = New SqlServerCe.SqlCeConnection("DataSource=" & gvCurrentDatabase)
         dbUpdateCmd = dbFirstCon.CreateCommand
-
-        dbFirstCmd = dbFirstCon.CreateCommand
 
         If iUpdateType = "Insert" Then
             dbUpdateCmd.CommandText = "Insert into tRecords(iCancellation,iCatalog,iColour,iConditionId,iCost,iCountry, iDescription,iFace_Value,iFaults,iGroupId,iGum,iHinged,iMarket_Value,iPurchased,iQuantity,iRemarks,iTopic,iTypeId,iYear,iImage)Values(?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)"
@@ -1231,12 +1228,8 @@ Module DatabaseText
     ''' </summary>
     Public Sub gpDbExport(ByVal MyRecord As Integer)
 
-        Dim bAccept, bSuccess As Boolean
-        Dim iFileOut, sWrite, iSearch As String
+        Dim sWrite, iSearch As String
         Dim Row As DataRow
-
-        bAccept = True
-        bSuccess = True
 
         Try
             Dim fDialog As New SaveFileDialog
