@@ -444,7 +444,7 @@ Partial Public Class frmMain
     Private Sub btnMaint_Insert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMaint_Insert.Click
         ' Index 0 has no table behind it, so there is nothing to insert into.
         If cboMaint.SelectedIndex = 0 Then
-            MsgBox("Please select maintenance type.", 0, gvMsgHeader)
+            MsgBox("Please select maintenance type.", MsgBoxStyle.OkOnly, gvMsgHeader)
             cboMaint.Focus()
             Exit Sub
         End If
@@ -463,11 +463,11 @@ Partial Public Class frmMain
         ' "<NA>" is the default row and cannot be edited. Blank text means no description is
         ' selected.
         If txtMaint.Text = "<NA>" Then
-            MsgBox("Cannot edit default record.", 0, gvMsgHeader)
+            MsgBox("Cannot edit default record.", MsgBoxStyle.OkOnly, gvMsgHeader)
             Exit Sub
 
         ElseIf txtMaint.Text = "" Then
-            MsgBox("Please select a description to edit.", 0, gvMsgHeader)
+            MsgBox("Please select a description to edit.", MsgBoxStyle.OkOnly, gvMsgHeader)
             Exit Sub
         End If
 
@@ -545,7 +545,7 @@ Partial Public Class frmMain
     Private Sub btnMaint_Update_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMaint_Update.Click
 
         If txtMaint.Text = "" Then
-            MsgBox("Please enter description.", 0, gvMsgHeader)
+            MsgBox("Please enter description.", MsgBoxStyle.OkOnly, gvMsgHeader)
             txtMaint.Focus()
             Exit Sub
         End If
@@ -574,11 +574,11 @@ Partial Public Class frmMain
 
         ' The same guards as Edit apply here. The default row cannot be deleted.
         If txtMaint.Text = "<NA>" Then
-            MsgBox("Cannot delete default record.", 0, gvMsgHeader)
+            MsgBox("Cannot delete default record.", MsgBoxStyle.OkOnly, gvMsgHeader)
             Exit Sub
 
         ElseIf txtMaint.Text = "" Then
-            MsgBox("Please select a description to delete.", 0, gvMsgHeader)
+            MsgBox("Please select a description to delete.", MsgBoxStyle.OkOnly, gvMsgHeader)
             Exit Sub
         End If
 

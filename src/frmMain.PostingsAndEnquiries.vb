@@ -6,19 +6,19 @@ Partial Public Class frmMain
 
 		' The checks run in this order, and the first missing field gets the focus.
 		If txtDetails_Title.Text = "" Then
-			MsgBox("Please enter title.", 0, gvMsgHeader)
+			MsgBox("Please enter title.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			txtDetails_Title.Focus()
 			Exit Sub
 		ElseIf cboDetails_Group.SelectedIndex = -1 Then
-			MsgBox("Please select group.", 0, gvMsgHeader)
+			MsgBox("Please select group.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			cboDetails_Group.Focus()
 			Exit Sub
 		ElseIf cboDetails_Type.SelectedIndex = -1 Then
-			MsgBox("Please select type.", 0, gvMsgHeader)
+			MsgBox("Please select type.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			cboDetails_Type.Focus()
 			Exit Sub
 		ElseIf cboDetails_Condition.SelectedIndex = -1 Then
-			MsgBox("Please select condition.", 0, gvMsgHeader)
+			MsgBox("Please select condition.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			cboDetails_Condition.Focus()
 			Exit Sub
 		End If
@@ -75,7 +75,7 @@ Partial Public Class frmMain
 		If cboDetails_Condition.SelectedIndex > -1 And (gvInputMode = "Insert" Or gvInputMode = "Edit") Then gvConditionId = fRetrieveId("tCondition", "iConditionId", cboDetails_Condition.Text, "iDescription")
 	End Sub
 	Private Sub btnInput_Duplicate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnInput_Duplicate.Click
-		If txtDetails_Title.Text = "" Then MsgBox("No record to duplicate.", 0, gvMsgHeader) : Exit Sub
+		If txtDetails_Title.Text = "" Then MsgBox("No record to duplicate.", MsgBoxStyle.OkOnly, gvMsgHeader) : Exit Sub
 		ShowWaitCursor(True)
 		Call EnqButtonUpdate()
 		' The ids are fetched explicitly because the copied combo selections do not change, so no
@@ -100,10 +100,10 @@ Partial Public Class frmMain
 				' Column 20 of the grid is read as the record id here and in the grid click
 				' handler, so the query's column order must keep it there.
 				gpDbExport(CType(dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 20), Integer))
-			Else : MsgBox("No records to export.", 0, gvMsgHeader)
+			Else : MsgBox("No records to export.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			End If
 		Catch e1 As IndexOutOfRangeException
-			MsgBox("No records to export.", 0, gvMsgHeader)
+			MsgBox("No records to export.", MsgBoxStyle.OkOnly, gvMsgHeader)
 		End Try
 	End Sub
 
@@ -129,10 +129,10 @@ Partial Public Class frmMain
 				lvSearchType = "Select R.*,T.iDescription iTypeDescription,C.iDescription iGroupDescription,X.iDescription iConditionDescription From tRecords R,tType T,tGroup C,tCondition X Where T.iTypeId=R.iTypeid and C.iGroupId=R.iGroupid and  X.iConditionId=R.iConditionId" & lvCriteria
 				ShowWaitCursor(True)
 				If fSearchDB(lvSearchType) = False Then
-					MsgBox("No records found.", 0, gvMsgHeader)
+					MsgBox("No records found.", MsgBoxStyle.OkOnly, gvMsgHeader)
 				Else : lblSearch_Found.Text = dtRecords.DefaultView.Count
 				End If
-			Else : MsgBox("No records found.", 0, gvMsgHeader)
+			Else : MsgBox("No records found.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			End If
 			' The wait cursor is reset here, outside the inner If, so it is also cleared after a
 			' "no records" message.
@@ -144,10 +144,10 @@ Partial Public Class frmMain
 		Try
 			If (dgdEnquire.CurrentRowIndex > -1 And dgdEnquire.Item(dgdEnquire.CurrentRowIndex, 0).ToString <> "") Then
 				gpDbExport(0)
-			Else : MsgBox("No records to export.", 0, gvMsgHeader)
+			Else : MsgBox("No records to export.", MsgBoxStyle.OkOnly, gvMsgHeader)
 			End If
 		Catch e1 As IndexOutOfRangeException
-			MsgBox("No records to export.", 0, gvMsgHeader)
+			MsgBox("No records to export.", MsgBoxStyle.OkOnly, gvMsgHeader)
 		End Try
 	End Sub
 
