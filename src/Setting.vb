@@ -33,8 +33,10 @@ Module Setting
     ''' defaults stay when nothing is stored.
     ''' </summary>
     Public Sub GetPath()
-        If fReadSetting("Folder") <> "" Then gvCurrentFolder = fReadSetting("Folder")
-        If fReadSetting("Database") <> "" Then gvDatabaseName = fReadSetting("Database")
+        Dim iFolder As String = fReadSetting("Folder")
+        Dim iDatabase As String = fReadSetting("Database")
+        If iFolder <> "" Then gvCurrentFolder = iFolder
+        If iDatabase <> "" Then gvDatabaseName = iDatabase
     End Sub
 
     Public Sub WritePath(ByVal MyFolder As String, ByVal MyDatabaseName As String)
